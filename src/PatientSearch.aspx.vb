@@ -102,7 +102,7 @@ Partial Public Class EMR_PatientSearch
                 End If
             Catch ex As Exception
                 _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
-                Response.Redirect("ErrorForm.aspx?Message=Failed to Load Search Appointment Details.")
+                Response.Redirect("../ErrorForm.aspx?Message=Failed to Load Search Appointment Details.")
             Finally
                 dtAppt.Dispose()
                 dtWeekDays.Dispose()

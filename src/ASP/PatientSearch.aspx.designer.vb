@@ -8,6 +8,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class emr_patientsearch_aspx
         Inherits Global.EMR_PatientSearch
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -46,23 +47,19 @@ Namespace ASP
         End Sub
 
         Private Sub __RenderContent1(ByVal __w As HtmlTextWriter, ByVal parameterContainer As Control)
-            Me.WriteUTF8ResourceString(__w, 0, 6892, True)
+            Me.WriteUTF8ResourceString(__w, 238, 372, True)
             __w.Write(HttpUtility.JavaScriptStringEncode(Me.Request("DoCode")))
-            Me.WriteUTF8ResourceString(__w, 6892, 1305, True)
+            Me.WriteUTF8ResourceString(__w, 668, 30, True)
             __w.Write(HttpUtility.JavaScriptStringEncode(Me.Request("PRSERVICE")))
-            Me.WriteUTF8ResourceString(__w, 8197, 828, True)
-            __w.Write(Me.hdnPtCode.ClientID)
-            Me.WriteUTF8ResourceString(__w, 9025, 325, True)
-            __w.Write(Me.hdnPtCode.ClientID)
-            Me.WriteUTF8ResourceString(__w, 9350, 4208, True)
+            Me.WriteUTF8ResourceString(__w, 759, 1644, True)
             __w.Write(HttpUtility.JavaScriptStringEncode(Me.Request("Module")))
             __w.Write("' == ""WE"" && '")
             __w.Write(HttpUtility.JavaScriptStringEncode(Me.Request("CallFrom")))
-            Me.WriteUTF8ResourceString(__w, 13558, 384, True)
+            Me.WriteUTF8ResourceString(__w, 2535, 73, True)
             __w.Write(HttpUtility.JavaScriptStringEncode(Me.Request("Module")))
             __w.Write("' == ""WE"" && '")
             __w.Write(HttpUtility.JavaScriptStringEncode(Me.Request("CallFrom")))
-            Me.WriteUTF8ResourceString(__w, 13942, 296, True)
+            Me.WriteUTF8ResourceString(__w, 2740, 321, True)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -448,7 +445,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            <div id=""divdays"" style=""display: none;float: right;margin-top: 2px;"">" & vbCrLf & "                                <label>Last</label>"))
             daysSelect = Me.__BuildControlddlDays()
             parser.AddParsedSubObject(daysSelect)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(14238, 299, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8177, 64, True))
             searchButton = Me.__BuildControlbtnSearch()
             parser.AddParsedSubObject(searchButton)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            "))
@@ -1560,7 +1557,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    "))
             searchListDivCtrl = Me.__BuildControlSearchListDiv()
             parser.AddParsedSubObject(searchListDivCtrl)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(14537, 274, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(15447, 21, True))
             searchListByVisitDivCtrl = Me.__BuildControlSearchListByVisitDiv()
             parser.AddParsedSubObject(searchListByVisitDivCtrl)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
@@ -1610,7 +1607,7 @@ Namespace ASP
             Dim loadMessage As UpdateProgress
             Dim resultsPanel As UpdatePanel
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(14811, 347, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3166, 127, True))
             closeButtonDiv = Me.__BuildControlDivRightCloseButton()
             parser.AddParsedSubObject(closeButtonDiv)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
@@ -1619,7 +1616,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
             pageSizeField = Me.__BuildControlhdnPageSize()
             parser.AddParsedSubObject(pageSizeField)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(15158, 455, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3763, 25, True))
             appSearchDiv = Me.__BuildControlAppSearch()
             parser.AddParsedSubObject(appSearchDiv)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
