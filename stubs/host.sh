@@ -27,11 +27,14 @@ start() {
   echo "Site: http://127.0.0.1:8089/SignIn.aspx?UserCode=DOC1&UserName=Doctor&HoCode=H1&DoCode=D01"
 }
 
+# The pid in the file, while that process is still the named program.
+running() { [ -f "$RUN/$2.pid" ] && grep -qa "$1" "/proc/$(cat "$RUN/$2.pid")/cmdline" 2>/dev/null; }
+
 stop() {
-  [ -f "$RUN/nginx.pid" ] && nginx -c "$top/stubs/nginx.conf" -p "$RUN/" -s stop 2>/dev/null || true
-  if [ -f "$RUN/mono.pid" ]; then
-    kill "$(cat "$RUN/mono.pid")" 2>/dev/null || true
-    while kill -0 "$(cat "$RUN/mono.pid")" 2>/dev/null; do sleep 0.2; done
+  running nginx nginx && nginx -c "$top/stubs/nginx.conf" -p "$RUN/" -s stop
+  if running fastcgi-mono-server4 mono; then
+    kill "$(cat "$RUN/mono.pid")"
+    while running fastcgi-mono-server4 mono; do sleep 0.2; done
   fi
   [ -d "$RUN/pg" ] && pg pg_ctl -D "$RUN/pg" -m fast -w stop >/dev/null 2>&1 || true
   rm -rf "$RUN"

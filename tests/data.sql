@@ -21,7 +21,8 @@ INSERT INTO visitdetl SELECT 100 + n, lpad((100 + n)::text, 10, '0'), 'D01', loc
 
 INSERT INTO ipadmiss VALUES
  ('IP0001', '0000000001', 'D01', localtimestamp - interval '5 days', 21, 31),
- ('IP0002', '0000000002', 'D01', localtimestamp - interval '100 days', 22, 32);
+ ('IP0002', '0000000002', 'D01', localtimestamp - interval '100 days', 22, 32),
+ ('IP0003', '0000000003', 'D03', localtimestamp - interval '200 days', 23, 33);
 INSERT INTO ipadmiss SELECT 'IP1' || lpad(n::text, 2, '0'), lpad((100 + n)::text, 10, '0'), 'D01', localtimestamp - n * interval '1 hour', n, n FROM generate_series(1, 12) n;
 
 INSERT INTO doctorsettings VALUES ('D01', false), ('D02', true);
