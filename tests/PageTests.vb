@@ -90,6 +90,7 @@ Public Class PageTests
         b.PostBack("btnSearch", "", "txtSearchAge=45")
         Assert.AreEqual(2, b.Rows("grdPatients").Length)
         StringAssert.Contains("AHMED ALI", b.Rows("grdPatients")(1))
+        StringAssert.DoesNotContain("value=""Emergency Visit""", b.Html, "VISITSEARCH without EMERGENCYVISIT")
     End Sub
 
     <Test>
