@@ -4,7 +4,7 @@ Imports System.Web.UI
 Partial Public Class EMR_DoctorHome
     Inherits System.Web.UI.MasterPage
 
-    Protected Sub Page_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
+    Private Sub DoctorHome_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
         ServeAsAspNet4(FindControl("DoctorContentPlaceHolder"))
     End Sub
 
