@@ -56,18 +56,17 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         'The patient's out-patient visits (OP) or admissions (IP) with the doctor that meet the page's condition, which ends with AND.
         Public Function GetPatientIPOPList(ByVal condition As String, ByVal doCode As String, ByVal visitType As String) As DataTable
-            Dim sql As String
+            Dim visits, dateColumn, columns As String
             If visitType = "IP" Then
-                sql = "SELECT " & PatientColumns & ", A.ptc_photo AS ""PatientPhoto"", S.sac_alias, ipadmiss.ipd_date AS ""AdmitDate"", ipadmiss.ip_no AS ""IpNo""," &
-                      " ipadmiss.do_code AS ""Docode"", ipadmiss.cv_slno AS ""CV_SLNO"", ipadmiss.tr_slno AS ""TR_SLNO""" &
-                      " FROM patient A JOIN ipadmiss ON ipadmiss.pt_no = A.pt_no LEFT JOIN salutation S ON S.sa_code = A.sa_code" &
-                      " CROSS JOIN (SELECT LOCALTIMESTAMP(0) AS sysdate) O WHERE " & condition & " ipadmiss.do_code = @p0 ORDER BY ipadmiss.ipd_date DESC"
+                visits = "ipadmiss" : dateColumn = "ipd_date"
+                columns = "ipadmiss.ipd_date AS ""AdmitDate"", ipadmiss.ip_no AS ""IpNo"", ipadmiss.do_code AS ""Docode"", ipadmiss.cv_slno AS ""CV_SLNO"", ipadmiss.tr_slno AS ""TR_SLNO"""
             Else
-                sql = "SELECT " & PatientColumns & ", A.ptc_ptname AS ""PatientName"", A.ptc_photo AS ""PatientPhoto"", S.sac_alias, Visitdetl.vsd_date AS ""VisitDate""," &
-                      " Visitdetl.vsd_slno AS ""VisitSlno"", Visitdetl.do_code AS ""DoCode"", Visitdetl.cv_slno AS ""CV_SLNO""" &
-                      " FROM patient A JOIN visitdetl Visitdetl ON Visitdetl.pt_no = A.pt_no LEFT JOIN salutation S ON S.sa_code = A.sa_code" &
-                      " CROSS JOIN (SELECT LOCALTIMESTAMP(0) AS sysdate) O WHERE " & condition & " Visitdetl.do_code = @p0 ORDER BY Visitdetl.vsd_date DESC"
+                visits = "Visitdetl" : dateColumn = "vsd_date"
+                columns = "A.ptc_ptname AS ""PatientName"", Visitdetl.vsd_date AS ""VisitDate"", Visitdetl.vsd_slno AS ""VisitSlno"", Visitdetl.do_code AS ""DoCode"", Visitdetl.cv_slno AS ""CV_SLNO"""
             End If
+            Dim sql As String = "SELECT " & PatientColumns & ", A.ptc_photo AS ""PatientPhoto"", S.sac_alias, " & columns &
+                " FROM patient A JOIN " & visits & " ON " & visits & ".pt_no = A.pt_no LEFT JOIN salutation S ON S.sa_code = A.sa_code" &
+                " CROSS JOIN (SELECT LOCALTIMESTAMP(0) AS sysdate) O WHERE " & condition & " " & visits & ".do_code = @p0 ORDER BY " & visits & "." & dateColumn & " DESC"
             Return GetTable(sql, doCode)
         End Function
     End Class
