@@ -190,15 +190,16 @@ Public Class PageTests
     End Sub
 
     <Test>
-    Public Sub Job10_TheClientScriptsThePageLoadsAreServed()
+    Public Sub Job10_TheClientFilesThePageLoadsAreServed()
         Dim b As Browser = Doctor()
         Dim page As String = b.Url, html As String = b.Html
-        Dim scripts As New Dictionary(Of String, String) From {{"../Scripts/jquery.min.js", "jQuery"}, {"../UIComponents/Js/KeyFilters.js", "function alphabetOnly("},
-            {"../UIComponents/Js/Alerts.js", "function ShowError("}, {"Js/PatientSearch.js", "Load: function"}, {"Js/DoctorHome.js", "_uniqueIDToClientID"}}
-        For Each script In scripts
-            StringAssert.Contains("<script src=""" & script.Key & """></script>", html)
-            b.Open(New Uri(New Uri(page), script.Key).AbsolutePath)
-            StringAssert.Contains(script.Value, b.Html)
+        Dim files As New Dictionary(Of String, String) From {{"../Scripts/jquery.min.js", "jQuery"}, {"../UIComponents/Js/KeyFilters.js", "function alphabetOnly("},
+            {"../UIComponents/Js/Alerts.js", "function ShowError("}, {"Js/PatientSearch.js", "Load: function"}, {"Js/DoctorHome.js", "_uniqueIDToClientID"},
+            {"../Projects/DoctorModule/CSS/DrHome.css", "#divPatSearch"}}
+        For Each clientFile In files
+            Assert.That(html, Does.Contain("<script src=""" & clientFile.Key & """></script>").Or.Contain("<link href=""" & clientFile.Key & """ rel=""stylesheet"" />"))
+            b.Open(New Uri(New Uri(page), clientFile.Key).AbsolutePath)
+            StringAssert.Contains(clientFile.Value, b.Html)
         Next
     End Sub
 End Class

@@ -7,3 +7,12 @@
         return toClientID.call(this, uniqueID).replace(/^ctl00_DoctorContentPlaceHolder_/, 'DoctorContentPlaceHolder_');
     };
 })(Sys.WebForms.PageRequestManager.prototype);
+
+// A warning (ShowError) and the no-item message stand until the next postback begins; its answer first takes away
+// any that a script showed meanwhile (the service mode's first search), then shows its own.
+$(function () {
+    var prm = Sys.WebForms.PageRequestManager.getInstance();
+    var hideMessages = function () { $('#divAlert,#divNoItemFound').hide(); };
+    prm.add_beginRequest(hideMessages);
+    prm.add_pageLoading(hideMessages);
+});
