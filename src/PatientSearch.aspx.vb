@@ -58,6 +58,7 @@ Partial Public Class EMR_PatientSearch
                     RunScript("$('#DoctorContentPlaceHolder_UpdatePanel1').hide();", True)
                     RunScript("$('#DoctorContentPlaceHolder_txtSearchPatientID').val('" & HttpUtility.JavaScriptStringEncode(Request("Patient")) & "');" & "$('#DoctorContentPlaceHolder_btnSearch').click();", True)
                     AppSearch.Visible = True
+                    txtSearchPatientID.Value = Request("Patient")
                     Call SearchPatient()
                     Return
                 Else
@@ -220,7 +221,7 @@ Partial Public Class EMR_PatientSearch
             hrdPatDto.BPC_Ending = txtSearchPatientID.Value.Trim
             Dim res As String = blockCheckBLL.CheckBlockedPatient(hrdPatDto)
             If Not String.IsNullOrEmpty(res) Then
-                genfun.RunScript(Me, "ShowError('Warning','" & res & "');", False)
+                genfun.RunScript(Me, "ShowError('Warning','" & HttpUtility.JavaScriptStringEncode(res) & "');", False)
                 grdPatients.EmptyDataRowStyle.CssClass = "NoPInfoTd"
                 grdPatients.EmptyDataText = res & "(Click here to view the details.)"
                 grdPatients.DataBind()
@@ -337,6 +338,8 @@ Partial Public Class EMR_PatientSearch
 
             End If
         Catch ex As Exception
+            genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            genfun.RunScript(Me, "ShowError('Warning','Failed to search the patients.');", False)
             dtPatient.Dispose()
         End Try
     End Sub
@@ -463,6 +466,7 @@ Partial Public Class EMR_PatientSearch
             End If
         Catch ex As Exception
             genfun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            genfun.RunScript(Me, "ShowError('Warning','Failed to search the patients.');", False)
         Finally
             genfun.RunScript(Me, "$('#DoctorContentPlaceHolder_selOPIPFilter,#divdays').show()", True)
         End Try

@@ -81,6 +81,7 @@ Public Class PageTests
         StringAssert.Contains("$('#divNoItemFound').show();", b.Html)
         b.PostBack("btnSearch", "", "txtSearchPatientID=4")
         StringAssert.Contains("ShowError('Warning','Patient BLOCKED PERSON (0000000004)", b.Html)
+        StringAssert.Contains("Reason: FAMILY\u0027S DUPLICATE RECORD');", b.Html, "the reason's apostrophe stays inside the script's string")
         Assert.IsEmpty(b.Rows("grdPatients"))
     End Sub
 

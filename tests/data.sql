@@ -10,7 +10,7 @@ INSERT INTO patient VALUES
 INSERT INTO patient (pt_no, ptc_ptname, ptc_sex, ptn_yearage)
  SELECT lpad((100 + n)::text, 10, '0'), 'PAGER ' || chr(64 + n), 'T', 60 FROM generate_series(1, 12) n;
 
-INSERT INTO mrdblockpatient VALUES ('0000000004', 'DUPLICATE RECORD');
+INSERT INTO mrdblockpatient VALUES ('0000000004', 'FAMILY''S DUPLICATE RECORD');
 
 INSERT INTO visitdetl VALUES
  (1, '0000000001', 'D01', localtimestamp - interval '5 days', 11),

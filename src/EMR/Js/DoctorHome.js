@@ -9,7 +9,7 @@
 })(Sys.WebForms.PageRequestManager.prototype);
 
 // A warning (ShowError) and the no-item message stand until the next postback begins; its answer first takes away
-// any that a script showed meanwhile (the service mode's first search), then shows its own.
+// any that a script showed meanwhile (the service mode's first search, for a blocked or unknown patient), then shows its own.
 $(function () {
     var prm = Sys.WebForms.PageRequestManager.getInstance();
     var hideMessages = function () { $('#divAlert,#divNoItemFound').hide(); };
