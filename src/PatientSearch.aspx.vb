@@ -197,11 +197,11 @@ Partial Public Class EMR_PatientSearch
 
         Dim hospitalSettings As New Cylaza.Mediware.CAS.Core.HospitalSettingsDto
         Dim doctorSettings As New Cylaza.Mediware.CAS.Core.DoctorSettingsDto
-        Dim hrdPatDto As New Cylaza.Mediware.CAS.Core.MRDBlockPatientDto
+        Dim mrdPatDto As New Cylaza.Mediware.CAS.Core.MRDBlockPatientDto
         Dim crit As New Cylaza.Mediware.CAS.Core.Criteria
         Dim dtPatient As New DataTable
         Dim genfun As New GenFunction
-        Dim dReg As New DateTime
+        Dim dDOB As New DateTime
         Dim blockCheckBLL As New Cylaza.Mediware.CAS.Domain.PatientBLL
 
         Try
@@ -218,8 +218,8 @@ Partial Public Class EMR_PatientSearch
 
             End If
 
-            hrdPatDto.BPC_Ending = txtSearchPatientID.Value.Trim
-            Dim res As String = blockCheckBLL.CheckBlockedPatient(hrdPatDto)
+            mrdPatDto.BPC_Ending = txtSearchPatientID.Value.Trim
+            Dim res As String = blockCheckBLL.CheckBlockedPatient(mrdPatDto)
             If Not String.IsNullOrEmpty(res) Then
                 genfun.RunScript(Me, "ShowError('Warning','" & HttpUtility.JavaScriptStringEncode(res) & "');", False)
                 grdPatients.EmptyDataRowStyle.CssClass = "NoPInfoTd"
@@ -254,8 +254,8 @@ Partial Public Class EMR_PatientSearch
 
             If (txtSearchDOB.Value.Trim.Length > 0) Then
 
-                If (genfun.ConvertToDate(txtSearchDOB.Value, dReg, "dd/MM/yyyy")) Then
-                    crit.Add("PtDOB", "=", dReg, "AND")
+                If (genfun.ConvertToDate(txtSearchDOB.Value, dDOB, "dd/MM/yyyy")) Then
+                    crit.Add("PtDOB", "=", dDOB, "AND")
                 Else
                     grdPatients.DataSource = Nothing
                     grdPatients.DataBind()
@@ -351,7 +351,7 @@ Partial Public Class EMR_PatientSearch
         Dim strQuery As New StringBuilder
         Dim dtPatient As New DataTable
         Dim genfun As New GenFunction
-        Dim dReg As New DateTime
+        Dim dDOB As New DateTime
 
         Try
             hospitalSettings = SettingsBLL.GetHospitalSettings()
@@ -391,8 +391,8 @@ Partial Public Class EMR_PatientSearch
             End If
             If (txtSearchDOB.Value.Trim.Length > 0) Then
 
-                If (genfun.ConvertToDate(txtSearchDOB.Value, dReg, "dd/MM/yyyy")) Then
-                    strQuery.AppendLine(" A.PTD_DOB ='" & dReg.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "' AND")
+                If (genfun.ConvertToDate(txtSearchDOB.Value, dDOB, "dd/MM/yyyy")) Then
+                    strQuery.AppendLine(" A.PTD_DOB ='" & dDOB.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "' AND")
                 Else
                     grdPatients.DataSource = Nothing
                     grdPatients.DataBind()
