@@ -64,7 +64,7 @@ Partial Public Class EMR_PatientSearch
                 Else
                     If Request("SearchBy") <> "" Then
 
-                        Select Case Request("SearchBy").ToString.ToLower.Trim
+                        Select Case Request("SearchBy").ToLower.Trim
                             Case "patient id"
                                 txtSearchPatientID.Focus()
                                 txtSearchPatientID.Value = Request("SearchValue").ToUpper
